@@ -123,6 +123,26 @@ Module Define
         End Sub
     End Structure
 
+    ''' <summary>
+    ''' Holiday types as ParseHolidayString stores them: weekday types carry the Weekday() numbers
+    ''' Sunday = 1 to Saturday = 7, and Easter entries start at 8.
+    ''' </summary>
+    Public Enum HolidaysItemType
+        ihtOneWeekUp = 1
+        ihtOneWeekDown = 7
+        ihtEasterBefore2 = 8
+        ihtEasterAfter2 = 12
+    End Enum
+
+    ''' <summary>
+    ''' MultiHolidays, in the order of the "Overwrite", "Next Row" and "Next Column" items.
+    ''' </summary>
+    Public Enum MustOneHoliday
+        movhOneHoliday = 0
+        movhHorizontalHoliday = 1
+        movhVerticalHoliday = 2
+    End Enum
+
     ' Holiday Type & Name
     Public Structure HolidayInfoStruct
         Dim Expression As Short

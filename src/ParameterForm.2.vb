@@ -4,12 +4,6 @@ Partial Friend Class ParameterForm
     Public WithEvents tabMCalendar As System.Windows.Forms.TabPage
     Public WithEvents tabXLCalendar As System.Windows.Forms.TabControl
 
-    ''' <summary>
-    ''' &amp;H10000 is 65536. Row checks compare the last row a layout reaches against this
-    ''' constant, while column checks use a literal 256.
-    ''' </summary>
-    Private Const MINT_MAX_ROW As Integer = &H10000
-
     '******************************************************************************
     ' Module Level Procudure : Show sample of holiday name.
     '

@@ -3,14 +3,28 @@ Option Explicit On
 
 Friend Module PublicFunction
 
-    Public Const gstrSEP_DIR As String = "\"
+    Public ReadOnly gstrSEP_DIR As String = System.IO.Path.DirectorySeparatorChar
 
-    Public Sub ErrBox(ByRef strErr As String)
-        Dim strMsg As String
+    ' ********************************************************************************
+    ' ********************************************************************************
+    '  <Function Description>
+    '   Message box for error
+    ' --------------------------------------------------------------------------------
+    '  <Return>
+    '   None
+    ' --------------------------------------------------------------------------------
+    '  <Argument Description>
+    '   Message
+    ' ********************************************************************************
+    ' ********************************************************************************
+    Public Sub ErrBox(ByRef strMessage As String)
 
-        strMsg = "Error!" & vbCrLf & "Error Info: " & strErr
+        ' Clears any wait cursor left by the caller, such as the one SaveParameterFile sets,
+        ' before the box blocks.
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
-        MsgBox(strMsg, MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
+        MsgBox("Message: " & strMessage, MsgBoxStyle.Critical, My.Application.Info.ProductName)
+
     End Sub
 
     ''' <summary>
@@ -156,19 +170,30 @@ Friend Module PublicFunction
 
     End Function
 
-    Friend Function GetBaseName(ByVal strFilePath As String) As String
-        Dim strName As String
-        Dim strExt As String
+    ' ********************************************************************************
+    ' ********************************************************************************
+    '  <Function Description>
+    '   Get the file base name
+    ' --------------------------------------------------------------------------------
+    '  <Return>
+    '   The file base name
+    ' --------------------------------------------------------------------------------
+    '  <Argument Description>
+    '   FileName:           Full name of the file
+    ' ********************************************************************************
+    ' ********************************************************************************
+    Public Function GetBaseName(ByVal FileName As String) As String
 
-        strName = My.Computer.FileSystem.GetName(strFilePath)
-        strExt = My.Computer.FileSystem.GetFileInfo(strFilePath).Extension
+        Dim i As Short
+        Dim strTmp As String
 
-        If strExt = "" Then
-            GetBaseName = strName
-        Else
-            ' "report.xlsx" gives "report"; a name no longer than its extension gives "".
-            GetBaseName = strName.Substring(0, CInt(IIf(strName.Length > strExt.Length, strName.Length - strExt.Length, 0)))
-        End If
+        ' Cuts at the first dot, so "Plan.v2.xlsx" gives "Plan". FileName must contain a dot.
+        i = CShort(InStr(CStr(FileName), "."))
+        strTmp = Left(CStr(FileName), CInt(i - 1))
+
+        Return strTmp
+
+
     End Function
 
     ''' <summary>
@@ -300,9 +325,9 @@ Friend Module PublicFunction
             Exit Function
         ElseIf lngColId > 26 Then
             ' Inverse of GetCellId, e.g. 28: (27)\26 = 1 gives "A", 28-26 = 2 gives "B", so "AB".
-            strAddress = Chr$((lngColId - 1) \ 26 + 64) & Chr$(lngColId - ((lngColId - 1) \ 26) * 26 + 64)
+            strAddress = Chr((lngColId - 1) \ 26 + 64) & Chr(lngColId - ((lngColId - 1) \ 26) * 26 + 64)
         Else
-            strAddress = Chr$(lngColId + 64)
+            strAddress = Chr(lngColId + 64)
         End If
 
         If lngRowId <> 0 Then
