@@ -369,6 +369,7 @@ Partial Class MainForm
         Me.Name = "MainForm"
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.HelpProvider1.SetShowHelp(Me, True)
+        Me.KeyPreview = True
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "XLCalendar"
         CType(Me.nudStartYear, System.ComponentModel.ISupportInitialize).EndInit()

@@ -475,6 +475,29 @@ Partial Friend Class MainForm
     ' ********************************************************************************
     ' ********************************************************************************
     '  <Function Description>
+    '   Display the help file on F1 (Mono's HelpProvider shows only help strings, never
+    '   the help file)
+    ' --------------------------------------------------------------------------------
+    '  <Return>
+    '   None
+    ' --------------------------------------------------------------------------------
+    '  <Argument Description>
+    '   None
+    ' ********************************************************************************
+    ' ********************************************************************************
+    Private Sub frmMain_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+
+        ' Handled keeps Windows from sending the F1 on to HelpProvider1 as well.
+        If e.KeyCode = Keys.F1 Then
+            Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace)
+            e.Handled = True
+        End If
+
+    End Sub
+
+    ' ********************************************************************************
+    ' ********************************************************************************
+    '  <Function Description>
     '   Open the current template
     ' --------------------------------------------------------------------------------
     '  <Return>
