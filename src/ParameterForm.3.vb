@@ -430,14 +430,14 @@ Partial Friend Class ParameterForm
         calMCalendar.MParameter.OutWeekNumber = IIf(chkMOutWeekNumber.CheckState = CheckState.Checked, True, False)
         If calMCalendar.MParameter.OutWeekNumber Then
             PublicFunction.GetCellId(Trim(txtMFirstCellofWeekNumber.Text), calMCalendar.MParameter.FirstRowOfWeekNumber, calMCalendar.MParameter.FirstColOfWeekNumber)
-            ' Maps the list position to a day count of 1, 4 or 7. Position 0 and no selection both
-            ' fall back to 1.
+            ' Maps the list position 0, 1 or 2 to a day count of 1, 4 or 7. No selection falls
+            ' back to 1.
             Select Case cboMFirstWeekAtLeastDay.SelectedIndex
-                Case 1
+                Case 0
                     calMCalendar.MParameter.FirstWeekContainAtLeastDay = 1
-                Case 2
+                Case 1
                     calMCalendar.MParameter.FirstWeekContainAtLeastDay = 4
-                Case 3
+                Case 2
                     calMCalendar.MParameter.FirstWeekContainAtLeastDay = 7
                 Case Else
                     calMCalendar.MParameter.FirstWeekContainAtLeastDay = 1
