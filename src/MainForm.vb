@@ -514,8 +514,13 @@ Partial Friend Class MainForm
         Try
 
             Dim strTemplateFile As String = My.Computer.FileSystem.CombinePath(gstrTemplatePath, cboTemplateFile.Text)
-            ' Opens the template with the program associated with its file type.
-            Process.Start(strTemplateFile)
+            ' Opens the template with the program associated with its file type. Mono's
+            ' Process.Start refuses a document, so on Unix xdg-open is given the quoted path.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", Chr(34) & strTemplateFile & Chr(34))
+            Else
+                Process.Start(strTemplateFile)
+            End If
 
         Catch ex As Exception
 
