@@ -162,4 +162,15 @@ Friend Class HolidayForm
         FileChanged = False
     End Sub
 
+    ''' <summary>
+    ''' Displays the help file on F1: Mono's HelpProvider shows only help strings, never the help
+    ''' file. Handled keeps Windows from sending the F1 on to HelpProvider1 as well.
+    ''' </summary>
+    Private Sub frmHoliday_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace)
+            e.Handled = True
+        End If
+    End Sub
+
 End Class

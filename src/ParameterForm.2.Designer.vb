@@ -1314,6 +1314,7 @@ Partial Class ParameterForm
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
 		Me.HelpProvider1.SetHelpKeyword(Me, "50500")
 		Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.TopicId)
+		Me.KeyPreview = True
 		Me.Location = New System.Drawing.Point(3, 29)
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False

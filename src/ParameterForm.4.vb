@@ -602,6 +602,17 @@ Partial Friend Class ParameterForm
     End Sub
 
     ''' <summary>
+    ''' Displays the help file on F1: Mono's HelpProvider shows only help strings, never the help
+    ''' file. Handled keeps Windows from sending the F1 on to HelpProvider1 as well.
+    ''' </summary>
+    Private Sub frmParameter_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace)
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Every edit counts as a change, including text set while loading; frmParameter_Load clears
     ''' the flags afterwards.
     ''' </summary>
