@@ -1149,11 +1149,11 @@ Module File
 
                         ' Example: a date of 1123 gives month 11 and day 23. A date of 101 gives
                         ' month 1 and day 1.
-                        intMonth = CInt(intTmp / 100)
+                        intMonth = intTmp \ 100
                         intDay = intTmp Mod 100
 
                         ' Check month and day
-                        If intMonth < 0 Or intMonth > 12 Then
+                        If intMonth < 1 Or intMonth > 12 Then
                             Exit Function
                         Else
                             ' Only fixed dates are checked against the month length. gintMonthDays

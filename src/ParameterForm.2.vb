@@ -27,7 +27,8 @@ Partial Friend Class ParameterForm
     '******************************************************************************
     ' Module Level Procudure : Show sample of holiday name.
     '
-    '                          called by : cmdYAdd_Click
+    '                          called by : SetYCalendarControl
+    '                                       cmdYAdd_Click
     '                                       cmdYEdit_Click
     '                                       cmdYDelete_Click
     ' Date      : 31-Aug-06
@@ -320,6 +321,9 @@ Partial Friend Class ParameterForm
             gholChgYHolidayList.list(i).Name = calYCalendar.MParameter.HolidayName(i)
         Next
 
+        ' As on the monthly tab, the label shows the first holiday just loaded.
+        Call ShowYHolidaySample()
+
         '*****************************************************
         '** For output calendar
         '*****************************************************
@@ -605,7 +609,7 @@ Partial Friend Class ParameterForm
                 ErrBox("The max col of holiday is greater than " & 256 & "," & vbCrLf & _
                       "please change the first cell of holiday or col interval of day.")
                 tabXLCalendar.SelectedIndex = 0
-                txtMFirstCellofDay.Focus()
+                txtMFirstCellofHoliday.Focus()
                 Exit Function
             End If
 
@@ -616,7 +620,7 @@ Partial Friend Class ParameterForm
                 ErrBox("The max row of holiday is greater than " & MINT_MAX_ROW & "," & vbCrLf & _
                       "please change the first cell of holiday or row interval of day.")
                 tabXLCalendar.SelectedIndex = 0
-                txtMFirstCellofDay.Focus()
+                txtMFirstCellofHoliday.Focus()
                 Exit Function
             End If
         End If

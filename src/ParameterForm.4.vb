@@ -481,6 +481,7 @@ Partial Friend Class ParameterForm
 		frmHoliday.ShowDialog(Me)
 
 		ShowMHolidaySample()
+		frmHoliday.Dispose()
 	End Sub
 
 	''' <summary>
@@ -522,6 +523,7 @@ Partial Friend Class ParameterForm
 		frmHoliday.ShowDialog(Me)
 
 		ShowYHolidaySample()
+		frmHoliday.Dispose()
 	End Sub
 
 	''' <summary>

@@ -79,7 +79,7 @@ Public Class ParameterTests
     Public Sub HolidayLinesWithAnUnknownTypeOrMonthAreSkipped()
         LoadShippedSettings()
         Dim strFile As String = GetTempName("Plan.ini")
-        IO.File.WriteAllLines(strFile, {"[Monthly Calendar]", "Holiday1=0101,,First", "Holiday2=0102,Holiday,Unknown type", "Holiday3=1301,,Month 13", "Holiday4=0704,,Last"})
+        IO.File.WriteAllLines(strFile, {"[Monthly Calendar]", "Holiday1=0101,,First", "Holiday2=0102,Holiday,Unknown type", "Holiday3=1301,,Month 13", "Holiday4=15,,Month 0", "Holiday5=55,Mon,Month 0", "Holiday6=0704,,Last"})
 
         File.ReadParameterFile(strFile, gcalMCalendar, gcalYCalendar)
 
