@@ -65,13 +65,13 @@ Friend Class HolidayForm
                 'Get Holiday From Parameter File With Same File Name
                 frmParam = GetForm("MainForm")
                 strHolidayFile = My.Computer.FileSystem.CombinePath(Define.gstrTemplatePath, PublicFunction.GetBaseName(frmParam.cboTemplateFile.Text) & ".ini")
-                ' 1 selects the monthly list and 2 the yearly one. Any other value reloads
-                ' nothing, and the previous list is shown again.
+                ' GINT_CMD_CHGMH selects the monthly list and GINT_CMD_CHGYH the yearly one. Any
+                ' other value reloads nothing, and the previous list is shown again.
                 Select Case Define.gintCmdBtn
-                    Case 1
+                    Case Define.GINT_CMD_CHGMH
                         intCalendar = 1
                         File.GetHolidayFromParaFile(intCalendar, strHolidayFile, HolidayList)
-                    Case 2
+                    Case Define.GINT_CMD_CHGYH
                         intCalendar = 2
                         File.GetHolidayFromParaFile(intCalendar, strHolidayFile, HolidayList)
                 End Select
@@ -95,7 +95,7 @@ Friend Class HolidayForm
         ' set below.
         frmParam = Owner
         Select Case Define.gintCmdBtn
-            Case 1
+            Case Define.GINT_CMD_CHGMH
                 If FileChanged = True Then
                     ' Count is copied first. Entries past the new count keep their old values.
                     Define.gholChgMHolidayList.Count = HolidayList.Count
@@ -106,7 +106,7 @@ Friend Class HolidayForm
                     Next
                     frmParam.MCalendarChanged = True
                 End If
-            Case 2
+            Case Define.GINT_CMD_CHGYH
                 If FileChanged = True Then
                     Define.gholChgYHolidayList.Count = HolidayList.Count
                     For intI = 0 To HolidayList.Count - 1
@@ -141,14 +141,14 @@ Friend Class HolidayForm
         ' untouched.
         HolidayList.Initialize()
         Select Case Define.gintCmdBtn
-            Case 1
+            Case Define.GINT_CMD_CHGMH
                 HolidayList.Count = Define.gholChgMHolidayList.Count
                 For intI = 0 To Define.gholChgMHolidayList.Count - 1
                     HolidayList.list(intI).Expression = Define.gholChgMHolidayList.list(intI).Expression
                     HolidayList.list(intI).Type = Define.gholChgMHolidayList.list(intI).Type
                     HolidayList.list(intI).Name = Define.gholChgMHolidayList.list(intI).Name
                 Next
-            Case 2
+            Case Define.GINT_CMD_CHGYH
                 HolidayList.Count = Define.gholChgYHolidayList.Count
                 For intI = 0 To Define.gholChgYHolidayList.Count - 1
                     HolidayList.list(intI).Expression = Define.gholChgYHolidayList.list(intI).Expression

@@ -130,10 +130,8 @@ Partial Friend Class ParameterForm
             Case 5
                 lintTemp = Convert.ToInt32(lintColNumber + 6 * nudYColInterval.Value + nudYColIntervalofMonth.Value * 11)
         End Select
-        ' The column limit 256 is a literal here and in every other column check, while the row
-        ' limit is a constant. Changing the sheet size means updating each occurrence.
-        If lintTemp > 256 Then
-            PublicFunction.ErrBox("The max col of day is greater than " & 256 & "," & vbCrLf & _
+        If lintTemp > MINT_MAX_COL Then
+            PublicFunction.ErrBox("The max col of day is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                     "please change the first cell of day, col interval of day or col interval of month.")
             tabXLCalendar.SelectedIndex = 1
             txtYFirstCellofDay.Focus()
@@ -201,8 +199,8 @@ Partial Friend Class ParameterForm
                 Case 5
                     lintTemp = Convert.ToInt32(lintColNumber + 6 * nudYColInterval.Value + nudYColIntervalofMonth.Value * 11)
             End Select
-            If lintTemp > 256 Then
-                PublicFunction.ErrBox("The max col of weekday is greater than " & 256 & "," & vbCrLf & _
+            If lintTemp > MINT_MAX_COL Then
+                PublicFunction.ErrBox("The max col of weekday is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                         "please change the first cell of weekday, col interval of day or col interval of month.")
                 tabXLCalendar.SelectedIndex = 1
                 txtYFirstCellofWeekday.Focus()
@@ -255,8 +253,8 @@ Partial Friend Class ParameterForm
                 cboYFirstWeekAtLeastDay.Focus()
                 Exit Function
             End If
-            If lintColNumber + 6 * nudYColInterval.Value > 256 Then
-                PublicFunction.ErrBox("The max col of week number is greater than " & 256 & "," & vbCrLf & _
+            If lintColNumber + 6 * nudYColInterval.Value > MINT_MAX_COL Then
+                PublicFunction.ErrBox("The max col of week number is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                         "please change the first cell of week number or col interval of day.")
                 tabXLCalendar.SelectedIndex = 1
                 txtYFirstCellofWeekNumber.Focus()
@@ -296,8 +294,8 @@ Partial Friend Class ParameterForm
                 Case 5
                     lintTemp = Convert.ToInt32(lintColNumber + nudYColIntervalofMonth.Value * 11)
             End Select
-            If lintTemp > 256 Then
-                PublicFunction.ErrBox("The max col of month is greater than " & 256 & "," & vbCrLf & _
+            If lintTemp > MINT_MAX_COL Then
+                PublicFunction.ErrBox("The max col of month is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                         "please change the first cell of month or col interval of month.")
                 tabXLCalendar.SelectedIndex = 1
                 txtYFirstCellofMonth.Focus()
@@ -366,8 +364,8 @@ Partial Friend Class ParameterForm
                 Case 5
                     lintTemp = Convert.ToInt32(lintColNumber + 6 * nudYColInterval.Value + nudYColIntervalofMonth.Value * 11)
             End Select
-            If lintTemp > 256 Then
-                PublicFunction.ErrBox("The max col of holiday is greater than " & 256 & "," & vbCrLf & _
+            If lintTemp > MINT_MAX_COL Then
+                PublicFunction.ErrBox("The max col of holiday is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                         "please change the first cell of holiday, col interval of day or col interval of month.")
                 tabXLCalendar.SelectedIndex = 1
                 txtYFirstCellofHoliday.Focus()

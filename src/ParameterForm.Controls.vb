@@ -426,8 +426,8 @@ Partial Friend Class ParameterForm
         '***************************************************************
         '** Check if day is exceeded EXCEL sheet
         '***************************************************************
-        If intCol + 6 * nudMColInterval.Value > 256 Then
-            ErrBox("The max col of day is greater than " & 256 & "," & vbCrLf & _
+        If intCol + 6 * nudMColInterval.Value > MINT_MAX_COL Then
+            ErrBox("The max col of day is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                   "please change the first cell of day or col interval of day.")
             tabXLCalendar.SelectedIndex = 0
             txtMFirstCellofDay.Focus()
@@ -478,8 +478,8 @@ Partial Friend Class ParameterForm
 
             ' Weekday names form one row of seven entries spaced like the day columns, so only the
             ' column extent is tested here, using the weekday cell's own column.
-            If intCol + 6 * nudMColInterval.Value > 256 Then
-                ErrBox("The max col of weekday is greater than " & 256 & "," & vbCrLf & _
+            If intCol + 6 * nudMColInterval.Value > MINT_MAX_COL Then
+                ErrBox("The max col of weekday is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                       "please change the first cell of weekday or col interval of day.")
                 tabXLCalendar.SelectedIndex = 0
                 txtMFirstCellofWeekday.Focus()
@@ -519,8 +519,8 @@ Partial Friend Class ParameterForm
 
             ' The week number column extent is tested with the day column interval from this
             ' cell's column. No row test is made here.
-            If intCol + 6 * nudMColInterval.Value > 256 Then
-                ErrBox("The max col of week number is greater than " & 256 & "," & vbCrLf & _
+            If intCol + 6 * nudMColInterval.Value > MINT_MAX_COL Then
+                ErrBox("The max col of week number is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                       "please change the first cell of week number or col interval of day.")
                 tabXLCalendar.SelectedIndex = 0
                 txtMFirstCellofWeekNumber.Focus()
@@ -605,8 +605,8 @@ Partial Friend Class ParameterForm
             '***************************************************************
             '** Check if  col of holiday is exceeded EXCEL sheet
             '***************************************************************
-            If intCol + 6 * nudMColInterval.Value > 256 Then
-                ErrBox("The max col of holiday is greater than " & 256 & "," & vbCrLf & _
+            If intCol + 6 * nudMColInterval.Value > MINT_MAX_COL Then
+                ErrBox("The max col of holiday is greater than " & MINT_MAX_COL & "," & vbCrLf & _
                       "please change the first cell of holiday or col interval of day.")
                 tabXLCalendar.SelectedIndex = 0
                 txtMFirstCellofHoliday.Focus()

@@ -470,13 +470,14 @@ Partial Friend Class ParameterForm
 	End Sub
 
     ''' <summary>
-    ''' 1 marks the monthly button and 2 the yearly one; the value is set before HolidayForm is
-    ''' created. ShowDialog is modal, so the sample is refreshed only after the editor closes.
+    ''' GINT_CMD_CHGMH marks the monthly button and GINT_CMD_CHGYH the yearly one; the value is set
+    ''' before HolidayForm is created. ShowDialog is modal, so the sample is refreshed only after the
+    ''' editor closes.
     ''' </summary>
     Private Sub cmdMChangeHoliday_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMChangeHoliday.Click
 		Dim frmHoliday As HolidayForm
 
-		gintCmdBtn = 1
+		gintCmdBtn = GINT_CMD_CHGMH
 		frmHoliday = New HolidayForm
 		frmHoliday.ShowDialog(Me)
 
@@ -518,7 +519,7 @@ Partial Friend Class ParameterForm
     Private Sub cmdYChangeHoliday_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdYChangeHoliday.Click
 		Dim frmHoliday As HolidayForm
 
-		gintCmdBtn = 2
+		gintCmdBtn = GINT_CMD_CHGYH
 		frmHoliday = New HolidayForm
 		frmHoliday.ShowDialog(Me)
 
