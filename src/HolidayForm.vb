@@ -29,7 +29,7 @@ Friend Class HolidayForm
     End Function
     Private Sub ShowHolidayList(ByRef holHolidayList As Define.HolidayListStruct)
         Dim HolidayWeekName(12) As String
-        Dim intIdx As Short, intTmp As Integer
+        Dim intIdx As Short
         HolidayWeekName(0) = ""
         HolidayWeekName(1) = "Sunday"
         HolidayWeekName(2) = "Monday"
@@ -41,14 +41,13 @@ Friend Class HolidayForm
         HolidayWeekName(8) = "Easter"
         lvwHoliday.Items.Clear()
         For intIdx = 0 To holHolidayList.Count - 1
-            intTmp = intIdx
             ' Types below 8 show the expression padded to four digits, so 101 appears as "0101".
             ' Type 8 (Easter) shows the expression unchanged.
-            lvwHoliday.Items.Add(VB.IIf(holHolidayList.list(intTmp).Type < 8, Format(holHolidayList.list(intTmp).Expression, "0000"), holHolidayList.list(intTmp).Expression))
+            lvwHoliday.Items.Add(VB.IIf(holHolidayList.list(intIdx).Type < 8, Format(holHolidayList.list(intIdx).Expression, "0000"), holHolidayList.list(intIdx).Expression))
             ' Type indexes this table: 0 is blank, 1 to 7 are Sunday to Saturday, 8 is Easter. It
             ' must stay within 0 to 12.
-            lvwHoliday.Items(intIdx).SubItems.Add(HolidayWeekName(holHolidayList.list(intTmp).Type))
-            lvwHoliday.Items(intIdx).SubItems.Add(holHolidayList.list(intTmp).Name)
+            lvwHoliday.Items(intIdx).SubItems.Add(HolidayWeekName(holHolidayList.list(intIdx).Type))
+            lvwHoliday.Items(intIdx).SubItems.Add(holHolidayList.list(intIdx).Name)
         Next intIdx
     End Sub
 

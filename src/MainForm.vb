@@ -139,8 +139,6 @@ Partial Friend Class MainForm
     ' ********************************************************************************
     Private Sub ShowMonthCount()
 
-        Dim e As Exception
-
         ' Any error is caught and discarded, so the label keeps its previous text. The globals are
         ' updated on every change, even in One Year mode, until cmdGenerate_Click overwrites them.
         Try
@@ -159,8 +157,6 @@ Partial Friend Class MainForm
             lblMonthCnt.Text = "Total Months: " & gintMonthCnt
 
         Catch ex As Exception
-
-            e = ex
 
         End Try
 
@@ -413,7 +409,7 @@ Partial Friend Class MainForm
 
             ' The range may span at most two calendar years, which the month count below relies
             ' on.
-            If CShort(gintEndYear - gintStartYear) > 1 Then
+            If gintEndYear - gintStartYear > 1 Then
                 MsgBox("The end year can not more than " & CStr(gintStartYear + 1) & " (the start year + 1).", MsgBoxStyle.Exclamation, My.Application.Info.ProductName)
                 Me.nudEndYear.Focus()
                 Exit Sub

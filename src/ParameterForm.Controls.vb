@@ -51,8 +51,6 @@ Partial Friend Class ParameterForm
     ' Date      : 31-Aug-06
     '*****************************************************************************
     Private Sub SetMCalendarControl(ByRef calMCalendar As Define.MonthlyCalendarStruct)
-        Dim intRow As Integer
-        Dim intCol As Integer
         Dim i As Short
         Dim j As Short
         Dim strWeekdayName As String
@@ -194,8 +192,6 @@ Partial Friend Class ParameterForm
     ' Date      : 31-Aug-06
     '*****************************************************************************
     Private Sub SetYCalendarControl(ByRef calYCalendar As Define.YearlyCalendarStruct)
-        Dim intRow As Integer
-        Dim intCol As Integer
         Dim i As Short
         Dim j As Short
         Dim strWeekdayName As String
@@ -347,9 +343,6 @@ Partial Friend Class ParameterForm
         Dim intRowInterval As Integer
         Dim blnCheck As Boolean
         Dim strSheetName As String = ""
-        Dim i As Short
-        Dim j As Short
-        Dim idx As Short
 
         ' The result starts as False, so every Exit Function below reports failure. Only reaching
         ' the final assignment returns True.

@@ -25,7 +25,7 @@ Partial Friend Class ParameterForm
 		calYCalendar.MParameter.OutWeekday = IIf(chkYOutWeekday.CheckState = System.Windows.Forms.CheckState.Checked, True, False)
 		If calYCalendar.MParameter.OutWeekday = True Then
 			GetCellId(Trim(txtYFirstCellofWeekday.Text), calYCalendar.MParameter.FirstRowOfWeekday, calYCalendar.MParameter.FirstColOfWeekday)
-			calYCalendar.MParameter.WeekdayNameIdx = CShort(cboYWeekdayName.SelectedIndex)
+			calYCalendar.MParameter.WeekdayNameIdx = cboYWeekdayName.SelectedIndex
 		End If
 
 		calYCalendar.MParameter.OutWeekNumber = IIf(chkYOutWeekNumber.CheckState = System.Windows.Forms.CheckState.Checked, True, False)
@@ -49,7 +49,7 @@ Partial Friend Class ParameterForm
 		calYCalendar.MParameter.OutMonth = IIf(chkYOutMonth.CheckState = System.Windows.Forms.CheckState.Checked, True, False)
 		If calYCalendar.MParameter.OutMonth = True Then
 			GetCellId(Trim(txtYFirstCellofMonth.Text), calYCalendar.MParameter.FirstRowOfMonth, calYCalendar.MParameter.FirstColOfMonth)
-			calYCalendar.MParameter.MonthNameIdx = CShort(cboYMonthName.SelectedIndex)
+			calYCalendar.MParameter.MonthNameIdx = cboYMonthName.SelectedIndex
 		End If
 
 		calYCalendar.MParameter.OutYear = IIf(chkYOutYear.CheckState = System.Windows.Forms.CheckState.Checked, True, False)

@@ -47,12 +47,9 @@ Friend Module PublicFunction
     ''' it. blnQuotation keeps or drops the enclosing quotes.
     ''' </summary>
     Public Function strGetWordBySymbol(ByRef strSentence As String, ByRef lngPos As Integer, ByRef blnQuotation As Boolean) As String
-        Dim strWord As String       'Result
         Dim strChar As String
         Dim strTemp As String
         Dim blnInQuotation As Boolean
-
-        strWord = ""
 
         Call SkipSpace(strSentence, lngPos)
 
@@ -164,9 +161,7 @@ Friend Module PublicFunction
             lngPos = lngPos + 1
         Loop
 
-        strWord = strTemp
-
-        strGetWordBySymbol = strWord
+        strGetWordBySymbol = strTemp
 
     End Function
 
@@ -185,13 +180,11 @@ Friend Module PublicFunction
     Public Function GetBaseName(ByVal FileName As String) As String
 
         Dim i As Short
-        Dim strTmp As String
 
         ' Cuts at the first dot, so "Plan.v2.xlsx" gives "Plan". FileName must contain a dot.
-        i = CShort(InStr(CStr(FileName), "."))
-        strTmp = Left(CStr(FileName), CInt(i - 1))
+        i = CShort(InStr(FileName, "."))
 
-        Return strTmp
+        Return Left(FileName, i - 1)
 
 
     End Function
@@ -239,7 +232,6 @@ Friend Module PublicFunction
     End Function
 
     Friend Function GetCellId(ByVal strCell As String, ByRef lngRowId As Integer, ByRef lngColId As Integer) As Boolean
-        Dim blnIsSuccess As Boolean
         Dim intPara As Short
         Dim i As Integer
         Dim strColumn As String
@@ -248,7 +240,6 @@ Friend Module PublicFunction
 
         strRow = ""
         strColumn = ""
-        blnIsSuccess = False
         lngRowId = -1
         lngColId = -1
 
@@ -308,9 +299,7 @@ Friend Module PublicFunction
             End If
         End If
 
-        blnIsSuccess = True
-
-        GetCellId = blnIsSuccess
+        GetCellId = True
 
     End Function
 
