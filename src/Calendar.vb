@@ -62,9 +62,9 @@ Friend Class Calendar
     ''' from the start of week 1.
     ''' </summary>
     Private Function GetWeekNumber(ByRef dtmDate As Date, ByRef intFirstDayofWeek As Int16, ByRef intFristWeekAtLeastDays As Int16) As Int16
-        Dim dtmStartOfMonth As Date
-        Dim dtmStartOfLastMonth As Date
-        Dim dtmStartOfNextMonth As Date
+        Dim dtmStartOfYear As Date
+        Dim dtmStartOfLastYear As Date
+        Dim dtmStartOfNextYear As Date
         Dim intCurrentYear As Int16
 
         If (intFirstDayofWeek <= 0 Or intFirstDayofWeek > 7 Or intFristWeekAtLeastDays <= 0 Or intFristWeekAtLeastDays > 7) Then
@@ -73,21 +73,21 @@ Friend Class Calendar
         End If
 
         intCurrentYear = Year(dtmDate)
-        dtmStartOfMonth = GetStartOfMonth(intCurrentYear, 1, intFirstDayofWeek, intFristWeekAtLeastDays)
-        dtmStartOfLastMonth = GetStartOfMonth(intCurrentYear - 1, 1, intFirstDayofWeek, intFristWeekAtLeastDays)
-        dtmStartOfNextMonth = GetStartOfMonth(intCurrentYear + 1, 1, intFirstDayofWeek, intFristWeekAtLeastDays)
+        dtmStartOfYear = GetStartOfMonth(intCurrentYear, 1, intFirstDayofWeek, intFristWeekAtLeastDays)
+        dtmStartOfLastYear = GetStartOfMonth(intCurrentYear - 1, 1, intFirstDayofWeek, intFristWeekAtLeastDays)
+        dtmStartOfNextYear = GetStartOfMonth(intCurrentYear + 1, 1, intFirstDayofWeek, intFristWeekAtLeastDays)
 
         ' Only with a 4-day minimum do late-December days roll into week 1 of the next year; with
         ' a Monday start this matches ISO 8601. Other minimums keep counting the current year.
-        If dtmDate >= dtmStartOfNextMonth And intFristWeekAtLeastDays = 4 Then
+        If dtmDate >= dtmStartOfNextYear And intFristWeekAtLeastDays = 4 Then
             'Calculate next year week number
-            GetWeekNumber = (dtmDate.ToOADate - dtmStartOfNextMonth.ToOADate) \ 7 + 1
-        ElseIf dtmDate < dtmStartOfMonth Then
+            GetWeekNumber = (dtmDate.ToOADate - dtmStartOfNextYear.ToOADate) \ 7 + 1
+        ElseIf dtmDate < dtmStartOfYear Then
             'Calculate last year week number. Used for judging cross year
-            GetWeekNumber = (dtmDate.ToOADate - dtmStartOfLastMonth.ToOADate) \ 7 + 1
+            GetWeekNumber = (dtmDate.ToOADate - dtmStartOfLastYear.ToOADate) \ 7 + 1
         Else
             'Calculate current year week number
-            GetWeekNumber = (dtmDate.ToOADate - dtmStartOfMonth.ToOADate) \ 7 + 1
+            GetWeekNumber = (dtmDate.ToOADate - dtmStartOfYear.ToOADate) \ 7 + 1
         End If
     End Function
 
@@ -190,7 +190,7 @@ Friend Class Calendar
         Dim dtmEaster As Date
         Dim dtmTempDate As Date
         Dim intHolidayMonth, intHolidayDay As Int16
-        Dim intTempMonth, intTempWeekday, intTempOffSet As Int16
+        Dim intLastDayWeekday, intTempWeekday, intTempOffSet As Int16
 
         dtmEaster = GetEaster(intYear)
 
@@ -214,11 +214,11 @@ Friend Class Calendar
                         intHolidayDay = IIf(intTempWeekday > calMonth.HolidayType(idx), 7, 0) + 7 * (intTempOffSet - 1) + calMonth.HolidayType(idx) - intTempWeekday + 1
                     Else
                         ' Offsets of 5 and more count back from the month end: 5 is the last such
-                        ' weekday, 6 the one before. intTempMonth is the weekday of the last day,
-                        ' with Saturday as 0. May 2024: (4 + 31 - 1) Mod 7 = 6, so the last Monday
-                        ' is 31 - 6 + 2 = 27.
-                        intTempMonth = (intTempWeekday + GetMonthDays(intYear, intHolidayMonth) - 1) Mod 7
-                        intHolidayDay = GetMonthDays(intYear, intHolidayMonth) - intTempMonth - 7 * (intTempOffSet - 5) + calMonth.HolidayType(idx) - IIf(calMonth.HolidayType(idx) > intTempMonth, 7, 0)
+                        ' weekday, 6 the one before. The weekday of the last day counts Saturday as
+                        ' 0. May 2024: (4 + 31 - 1) Mod 7 = 6, so the last Monday is 31 - 6 + 2 =
+                        ' 27.
+                        intLastDayWeekday = (intTempWeekday + GetMonthDays(intYear, intHolidayMonth) - 1) Mod 7
+                        intHolidayDay = GetMonthDays(intYear, intHolidayMonth) - intLastDayWeekday - 7 * (intTempOffSet - 5) + calMonth.HolidayType(idx) - IIf(calMonth.HolidayType(idx) > intLastDayWeekday, 7, 0)
                     End If
                 ' Easter types store a signed day offset in HolidayDate, so the holiday can land
                 ' in a different month from Easter.
@@ -315,8 +315,8 @@ Friend Class Calendar
     ''' </summary>
     Private Sub FillOneMonth(ByRef xlWorksheet As Microsoft.Office.Interop.Excel.Worksheet, ByRef intYear As Int16, ByRef intMonth As Int16, ByRef calMonth As MonthParameterStruct, ByRef htHolidays As HolidaysStruct)
         Dim dtmDay As Date
-        Dim intStartDayWeek, intWeekNum, intWeekday As Int16
-        Dim intCurrRow, intTempMod As Integer
+        Dim intStartDayWeek, intFirstFullWeekDay, intWeekday As Int16
+        Dim intCurrRow, intCurrCol As Integer
         Dim intLoopCounter As Int16
         Dim intTempOffSet As Int16
 
@@ -344,17 +344,17 @@ Friend Class Calendar
                 ' Day of the month on which the first full week starts. With the 1st on Thursday
                 ' (5) and a Monday start (1): (8 - 3) Mod 7 = 5. A result of 1 means the month
                 ' opens a week and no partial row is numbered.
-                intWeekNum = (8 - (intStartDayWeek - calMonth.FirstDayOfWeek - 1)) Mod 7
-                If intWeekNum = 0 Then
-                    intWeekNum = 7
+                intFirstFullWeekDay = (8 - (intStartDayWeek - calMonth.FirstDayOfWeek - 1)) Mod 7
+                If intFirstFullWeekDay = 0 Then
+                    intFirstFullWeekDay = 7
                 End If
                 ' The leading partial week gets the number of the 1st, which can be a week of the
                 ' previous year.
-                If intWeekNum > 1 Then 'filling last year week number
+                If intFirstFullWeekDay > 1 Then 'filling last year week number
                     xlWorksheet.Cells(calMonth.FirstRowOfWeekNumber + intLoopCounter * calMonth.RowIntervalOfDay, calMonth.FirstColOfWeekNumber).Value = GetWeekNumber(dtmDate:=DateSerial(intYear, intMonth, 1), intFirstDayofWeek:=calMonth.FirstDayOfWeek + 1, intFristWeekAtLeastDays:=calMonth.FirstWeekContainAtLeastDay)
                     intLoopCounter = intLoopCounter + 1
                 End If
-                For intDay As Int16 = intWeekNum To GetMonthDays(intYear, intMonth) Step 7
+                For intDay As Int16 = intFirstFullWeekDay To GetMonthDays(intYear, intMonth) Step 7
                     'Weekly loop of each month
                     xlWorksheet.Cells(calMonth.FirstRowOfWeekNumber + intLoopCounter * calMonth.RowIntervalOfDay, calMonth.FirstColOfWeekNumber).Value = GetWeekNumber(dtmDate:=DateSerial(intYear, intMonth, intDay), intFirstDayofWeek:=calMonth.FirstDayOfWeek + 1, intFristWeekAtLeastDays:=calMonth.FirstWeekContainAtLeastDay)
                     intLoopCounter = intLoopCounter + 1
@@ -374,9 +374,9 @@ Friend Class Calendar
                 End If
                 ' Column within the week. With the 1st on Thursday and a Monday start: (7 + 0 + 3)
                 ' Mod 7 = 3, the fourth column.
-                intTempMod = (7 + intDay - 1 + intStartDayWeek - calMonth.FirstDayOfWeek - 1) Mod 7
+                intCurrCol = (7 + intDay - 1 + intStartDayWeek - calMonth.FirstDayOfWeek - 1) Mod 7
 
-                xlWorksheet.Cells(calMonth.FirstRowOfDay + intCurrRow * calMonth.RowIntervalOfDay, calMonth.FirstColOfDay + intTempMod * calMonth.ColIntervalOfDay).Value = intDay
+                xlWorksheet.Cells(calMonth.FirstRowOfDay + intCurrRow * calMonth.RowIntervalOfDay, calMonth.FirstColOfDay + intCurrCol * calMonth.ColIntervalOfDay).Value = intDay
 
                 If calMonth.OutHoliday = True And htHolidays.Count > 0 Then
                     dtmDay = DateSerial(intYear, intMonth, intDay)
@@ -389,14 +389,14 @@ Friend Class Calendar
                             If dtmDay = htHolidays.HolidayDate(htHolidays.IndexPointer) Then
                                 Select Case calMonth.MultiHolidays
                                     Case MustOneHoliday.movhOneHoliday
-                                        xlWorksheet.Cells(calMonth.FirstRowOfHoliday + intCurrRow * calMonth.RowIntervalOfDay, calMonth.FirstColOfHoliday + intTempMod * calMonth.ColIntervalOfDay).Value = htHolidays.HolidayName(htHolidays.IndexPointer)
+                                        xlWorksheet.Cells(calMonth.FirstRowOfHoliday + intCurrRow * calMonth.RowIntervalOfDay, calMonth.FirstColOfHoliday + intCurrCol * calMonth.ColIntervalOfDay).Value = htHolidays.HolidayName(htHolidays.IndexPointer)
                                     Case MustOneHoliday.movhHorizontalHoliday
                                         ' Each further holiday on the same day moves one row down
                                         ' here, while the vertical mode below moves one column
                                         ' right.
-                                        xlWorksheet.Cells(calMonth.FirstRowOfHoliday + intCurrRow * calMonth.RowIntervalOfDay + intTempOffSet, calMonth.FirstColOfHoliday + intTempMod * calMonth.ColIntervalOfDay).Value = htHolidays.HolidayName(htHolidays.IndexPointer)
+                                        xlWorksheet.Cells(calMonth.FirstRowOfHoliday + intCurrRow * calMonth.RowIntervalOfDay + intTempOffSet, calMonth.FirstColOfHoliday + intCurrCol * calMonth.ColIntervalOfDay).Value = htHolidays.HolidayName(htHolidays.IndexPointer)
                                     Case MustOneHoliday.movhVerticalHoliday
-                                        xlWorksheet.Cells(calMonth.FirstRowOfHoliday + intCurrRow * calMonth.RowIntervalOfDay, calMonth.FirstColOfHoliday + intTempMod * calMonth.ColIntervalOfDay + intTempOffSet).Value = htHolidays.HolidayName(htHolidays.IndexPointer)
+                                        xlWorksheet.Cells(calMonth.FirstRowOfHoliday + intCurrRow * calMonth.RowIntervalOfDay, calMonth.FirstColOfHoliday + intCurrCol * calMonth.ColIntervalOfDay + intTempOffSet).Value = htHolidays.HolidayName(htHolidays.IndexPointer)
                                 End Select
                                 intTempOffSet = intTempOffSet + 1
                             ElseIf dtmDay < htHolidays.HolidayDate(htHolidays.IndexPointer) Then

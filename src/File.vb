@@ -1201,7 +1201,7 @@ Module File
 
         Dim intPosStartOfCellName As Integer
         Dim reader As StreamReader = Nothing
-        Dim section As String = "", strRecord As String = "", New_strWord As String
+        Dim section As String = "", strRecord As String = "", strValue As String
         Dim strWord As String = ""
         ' The list is cleared first, so a file without the section leaves it empty.
         holHolidayList.Count = 0
@@ -1235,8 +1235,8 @@ Module File
                 ' The value starts at the position left in intPosStartOfCellName by the second
                 ' call.
                 If strGetWordBySymbol(strRecord, intPosStartOfCellName, True) = "=" Then
-                    New_strWord = Trim(Mid(strRecord, intPosStartOfCellName))
-                    If New_strWord = "" Then
+                    strValue = Trim(Mid(strRecord, intPosStartOfCellName))
+                    If strValue = "" Then
                         Continue Do
                     End If
                     With holHolidayList
@@ -1245,7 +1245,7 @@ Module File
                         ' used as an index, and entries are stored in file order.
                         If (Left(strWord, 7) = "HOLIDAY") Then
                             ' Fetch holiday data
-                            If ParseHolidayString(New_strWord, .list(.Count).Expression, .list(.Count).Type, .list(.Count).Name) = True Then
+                            If ParseHolidayString(strValue, .list(.Count).Expression, .list(.Count).Type, .list(.Count).Name) = True Then
                                 .Count += 1
                             End If
                         End If
@@ -1280,10 +1280,10 @@ Module File
 
         Dim intIndex As Short
         Dim intTmp As Integer
-        Dim intInt2 As Integer
+        Dim intCol As Integer
         Dim arrTmp() As String
         Dim intNameIdx As Short
-        Dim shtHolidayDtae As Short
+        Dim intHolidayDate As Short
         Dim intHolidayType As Short
         Dim strHolidayName As String = ""
         Dim section As Short = 0
@@ -1437,17 +1437,17 @@ Module File
                                         calYCalendar.MParameter.FirstDayOfWeek = CType(intTmp, Short)
                                 End Select
                             Case "FIRSTCELLOFDAY"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 1
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calMCalendar.MParameter.FirstRowOfDay = intTmp
-                                                calMCalendar.MParameter.FirstColOfDay = intInt2
+                                                calMCalendar.MParameter.FirstColOfDay = intCol
                                             End If
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.FirstRowOfDay = intTmp
-                                                calYCalendar.MParameter.FirstColOfDay = intInt2
+                                                calYCalendar.MParameter.FirstColOfDay = intCol
                                             End If
                                     End Select
                                 End If
@@ -1467,17 +1467,17 @@ Module File
                                         End If
                                 End Select
                             Case "FIRSTCELLOFWEEKDAY"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 1
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calMCalendar.MParameter.FirstRowOfWeekday = intTmp
-                                                calMCalendar.MParameter.FirstColOfWeekday = intInt2
+                                                calMCalendar.MParameter.FirstColOfWeekday = intCol
                                             End If
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.FirstRowOfWeekday = intTmp
-                                                calYCalendar.MParameter.FirstColOfWeekday = intInt2
+                                                calYCalendar.MParameter.FirstColOfWeekday = intCol
                                             End If
                                     End Select
                                 End If
@@ -1533,17 +1533,17 @@ Module File
                                         End If
                                 End Select
                             Case "FIRSTCELLOFWEEKNUMBER"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 1
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calMCalendar.MParameter.FirstRowOfWeekNumber = intTmp
-                                                calMCalendar.MParameter.FirstColOfWeekNumber = intInt2
+                                                calMCalendar.MParameter.FirstColOfWeekNumber = intCol
                                             End If
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.FirstRowOfWeekNumber = intTmp
-                                                calYCalendar.MParameter.FirstColOfWeekNumber = intInt2
+                                                calYCalendar.MParameter.FirstColOfWeekNumber = intCol
                                             End If
                                     End Select
                                 End If
@@ -1575,17 +1575,17 @@ Module File
                                         End If
                                 End Select
                             Case "FIRSTCELLOFMONTH"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 1
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calMCalendar.MParameter.FirstRowOfMonth = intTmp
-                                                calMCalendar.MParameter.FirstColOfMonth = intInt2
+                                                calMCalendar.MParameter.FirstColOfMonth = intCol
                                             End If
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.FirstRowOfMonth = intTmp
-                                                calYCalendar.MParameter.FirstColOfMonth = intInt2
+                                                calYCalendar.MParameter.FirstColOfMonth = intCol
                                             End If
                                     End Select
                                 End If
@@ -1639,29 +1639,29 @@ Module File
                                         End If
                                 End Select
                             Case "FIRSTCELLOFYEAR", "CELLOFFIRSTYEAR"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 1
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calMCalendar.MParameter.FirstRowOfYear = intTmp
-                                                calMCalendar.MParameter.FirstColOfYear = intInt2
+                                                calMCalendar.MParameter.FirstColOfYear = intCol
                                             End If
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.FirstRowOfYear = intTmp
-                                                calYCalendar.MParameter.FirstColOfYear = intInt2
+                                                calYCalendar.MParameter.FirstColOfYear = intCol
                                             End If
                                     End Select
                                 End If
                             ' A second year cell exists only for the yearly calendar, so this key
                             ' is ignored in the monthly section.
                             Case "SECONDCELLOFYEAR", "CELLOFSECONDYEAR"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.SecondRowOfYear = intTmp
-                                                calYCalendar.MParameter.SecondColOfYear = intInt2
+                                                calYCalendar.MParameter.SecondColOfYear = intCol
                                             End If
                                     End Select
                                 End If
@@ -1681,17 +1681,17 @@ Module File
                                         End If
                                 End Select
                             Case "FIRSTCELLOFHOLIDAY"
-                                If GetCellId(strValue, intTmp, intInt2) = True Then
+                                If GetCellId(strValue, intTmp, intCol) = True Then
                                     Select Case section
                                         Case 1
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calMCalendar.MParameter.FirstRowOfHoliday = intTmp
-                                                calMCalendar.MParameter.FirstColOfHoliday = intInt2
+                                                calMCalendar.MParameter.FirstColOfHoliday = intCol
                                             End If
                                         Case 2
-                                            If intTmp > 0 And intInt2 > 0 Then
+                                            If intTmp > 0 And intCol > 0 Then
                                                 calYCalendar.MParameter.FirstRowOfHoliday = intTmp
-                                                calYCalendar.MParameter.FirstColOfHoliday = intInt2
+                                                calYCalendar.MParameter.FirstColOfHoliday = intCol
                                             End If
                                     End Select
                                 End If
@@ -1715,20 +1715,20 @@ Module File
                                 ' in file order.
                                 If Left(strWord, 7) = "HOLIDAY" _
                                    AndAlso ParseHolidayString(strValue, _
-                                                              shtHolidayDtae, _
+                                                              intHolidayDate, _
                                                               intHolidayType, _
                                                               strHolidayName) = True Then
                                     Select Case section
                                         Case 1
                                             With calMCalendar.MParameter
-                                                .HolidayDate(.HolidayCnt) = shtHolidayDtae
+                                                .HolidayDate(.HolidayCnt) = intHolidayDate
                                                 .HolidayType(.HolidayCnt) = intHolidayType
                                                 .HolidayName(.HolidayCnt) = strHolidayName
                                                 .HolidayCnt += 1
                                             End With
                                         Case 2
                                             With calYCalendar.MParameter
-                                                .HolidayDate(.HolidayCnt) = shtHolidayDtae
+                                                .HolidayDate(.HolidayCnt) = intHolidayDate
                                                 .HolidayType(.HolidayCnt) = intHolidayType
                                                 .HolidayName(.HolidayCnt) = strHolidayName
                                                 .HolidayCnt += 1

@@ -55,15 +55,15 @@ Friend Class HolidayForm
     Private Sub cboHolidayFile_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboHolidayFile.SelectedIndexChanged
         Dim strHolidayFile As String
         Dim intCalendar As Short
-        Dim frmParam As MainForm
+        Dim frmMain As MainForm
 
         If cboHolidayFile.SelectedIndex >= 0 Then
             ' This entry exists only when a parameter file exists. It reads the .ini named after
             ' the template selected on MainForm.
             If cboHolidayFile.Text = MSTR_TEMPLATE_FILE Then
                 'Get Holiday From Parameter File With Same File Name
-                frmParam = GetForm("MainForm")
-                strHolidayFile = My.Computer.FileSystem.CombinePath(Define.gstrTemplatePath, PublicFunction.GetBaseName(frmParam.cboTemplateFile.Text) & ".ini")
+                frmMain = GetForm("MainForm")
+                strHolidayFile = My.Computer.FileSystem.CombinePath(Define.gstrTemplatePath, PublicFunction.GetBaseName(frmMain.cboTemplateFile.Text) & ".ini")
                 ' GINT_CMD_CHGMH selects the monthly list and GINT_CMD_CHGYH the yearly one. Any
                 ' other value reloads nothing, and the previous list is shown again.
                 Select Case Define.gintCmdBtn

@@ -533,7 +533,7 @@ Partial Friend Class ParameterForm
 	''' </summary>
 	Private Sub frmParameter_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim i, Col As Short
-		Dim WeekdayNameList As String
+		Dim strNameList As String
 
 		' Initialize Layout Combo Box
 		cboLayoutofMonths.Items.Add("1 x 12 Months")
@@ -545,22 +545,22 @@ Partial Friend Class ParameterForm
 
         ' Initialize WeekName Combo Box
         For i = 0 To gintWeekdayNameCnt - 1
-			WeekdayNameList = gstrWeekdayName(i, 0)
+			strNameList = gstrWeekdayName(i, 0)
 			For Col = 1 To 6
-				WeekdayNameList = WeekdayNameList & ", " & gstrWeekdayName(i, Col)
+				strNameList = strNameList & ", " & gstrWeekdayName(i, Col)
 			Next Col
-			cboMWeekdayName.Items.Add(WeekdayNameList)
-			cboYWeekdayName.Items.Add(WeekdayNameList)
+			cboMWeekdayName.Items.Add(strNameList)
+			cboYWeekdayName.Items.Add(strNameList)
 		Next i
 
 		' Initialize MonthName Combo Box
 		For i = 0 To gintMonthNameCnt - 1
-			WeekdayNameList = gstrMonthName(i, 0)
+			strNameList = gstrMonthName(i, 0)
 			For Col = 1 To 11
-				WeekdayNameList = WeekdayNameList & ", " & gstrMonthName(i, Col)
+				strNameList = strNameList & ", " & gstrMonthName(i, Col)
 			Next Col
-			cboMMonthName.Items.Add(WeekdayNameList)
-			cboYMonthName.Items.Add(WeekdayNameList)
+			cboMMonthName.Items.Add(strNameList)
+			cboYMonthName.Items.Add(strNameList)
 		Next i
 
 		' Initialize First Day of Week Combo Box
