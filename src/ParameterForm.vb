@@ -6,14 +6,8 @@ Partial Friend Class ParameterForm
 
 #Region " Windows フォーム デザイナで生成されたコード "
 
-    ''' <summary>
-    ''' Controls exist only after InitializeComponent runs, so any setup that touches them must
-    ''' follow that call.
-    ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
-        ' The Form base constructor must run before any designer code sets properties on this
-        ' form.
         MyBase.New()
 
         'Windows フォーム デザイナ用のこの呼び出しが必要です。
@@ -25,17 +19,11 @@ Partial Friend Class ParameterForm
     'Form は Dispose をオーバーライドしてコンポーネントの一覧をクリーンアップします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
-        ' Disposing is True only on an explicit Dispose call; on the finalizer path the managed
-        ' components must not be touched.
         If Disposing Then
-            ' The components container can stay Nothing when no component needing it was added, so
-            ' it is checked before use.
             If Not components Is Nothing Then
                 components.Dispose()
             End If
         End If
-        ' The base class releases the window handle and child controls, so it runs whether or not
-        ' Disposing is True.
         MyBase.Dispose(Disposing)
     End Sub
 
@@ -43,10 +31,6 @@ Partial Friend Class ParameterForm
     Private components As System.ComponentModel.IContainer
 
     Public ToolTip1 As System.Windows.Forms.ToolTip
-    ''' <summary>
-    ''' WithEvents is what lets Handles clauses bind to these fields, so dropping it breaks any
-    ''' handler that names the control.
-    ''' </summary>
     Public WithEvents txtYSecondCellofYear As System.Windows.Forms.TextBox
     Public WithEvents cboYFirstWeekAtLeastDay As System.Windows.Forms.ComboBox
     Public WithEvents txtYFirstCellofWeekNumber As System.Windows.Forms.TextBox
@@ -85,10 +69,6 @@ Partial Friend Class ParameterForm
     Public WithEvents lblYFirstCellofWeekday As System.Windows.Forms.Label
     Public WithEvents lblYRowInterval As System.Windows.Forms.Label
     Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
-    ''' <summary>
-    ''' NumericUpDown limits the spacing values to its own Minimum and Maximum, so they need no text
-    ''' parsing.
-    ''' </summary>
     Friend WithEvents nudMColInterval As System.Windows.Forms.NumericUpDown
     Friend WithEvents nudMRowInterval As System.Windows.Forms.NumericUpDown
     Friend WithEvents nudYColInterval As System.Windows.Forms.NumericUpDown
@@ -103,18 +83,11 @@ Partial Friend Class ParameterForm
     ''' </summary>
     Friend MCalendarChanged As Boolean = False
     Friend YCalendarChanged As Boolean = False
-    ''' <summary>
-    ''' These stay Nothing until assigned, so code reading them must allow for Nothing.
-    ''' </summary>
     Private MFirstDayofWeekStr As String
     Private YFirstDayofWeekStr As String
     ''' <summary>
-    ''' 256 fits in a Short, whose maximum is 32767.
+    ''' The last column and row of a sheet: 2^8 columns by 2^16 rows.
     ''' </summary>
     Private Const MINT_MAX_COL As Short = 256
-    ''' <summary>
-    ''' 65536 exceeds Short's maximum of 32767, so this limit must be an Integer; together the two
-    ''' match a grid of 2^8 columns by 2^16 rows.
-    ''' </summary>
     Private Const MINT_MAX_ROW As Integer = 65536
 End Class
