@@ -565,6 +565,7 @@ Partial Friend Class MainForm
         Dim frmParameter As New ParameterForm
 
         frmParameter.ShowDialog(Me)
+        Me.SetBtnStatus()
 
     End Sub
 
@@ -625,8 +626,7 @@ Partial Friend Class MainForm
 
     Private Sub frmMain_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
 
-        ' Runs each time this form regains focus, including after the parameter dialog closes, so
-        ' Save reflects any change made there.
+        ' Runs each time this form regains focus.
         Me.SetBtnStatus()
 
     End Sub

@@ -502,7 +502,7 @@ Partial Friend Class ParameterForm
 		'Outout Monthly Calendar User Defined Data to gcalMCalendar
 		frmMainForm = CType(Me.Owner, MainForm)
 		SetMCalendar(gcalMCalendar)
-		frmMainForm.MCalendarChanged = MCalendarChanged
+		frmMainForm.MCalendarChanged = frmMainForm.MCalendarChanged Or MCalendarChanged
 
 		'Yearly Calendar Check
 		If chkYOutCalendar.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
@@ -511,7 +511,7 @@ Partial Friend Class ParameterForm
 
 		'Outout Yearly Calendar User Defined Data to gcalYCalendar
 		SetYCalendar(gcalYCalendar)
-        frmMainForm.YCalendarChanged = YCalendarChanged
+        frmMainForm.YCalendarChanged = frmMainForm.YCalendarChanged Or YCalendarChanged
 
 		Me.Close()
 	End Sub

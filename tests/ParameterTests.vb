@@ -24,6 +24,11 @@ Public Class ParameterTests
             frmParameter.cboLayoutofMonths.SelectedIndex = 4
             frmParameter.cmdOK.PerformClick()
             Assert.True(frmMain.MCalendarChanged And frmMain.YCalendarChanged)
+            Using frmUnchanged As New ParameterForm
+                frmUnchanged.Show(frmMain)
+                frmUnchanged.cmdOK.PerformClick()
+            End Using
+            Assert.True(frmMain.MCalendarChanged And frmMain.YCalendarChanged)
         End Using
         Assert.Equal("Plan", gcalMCalendar.MParameter.SheetName)
         Assert.Equal(3, gcalMCalendar.MParameter.RowIntervalOfDay)
